@@ -71,7 +71,7 @@ Public Class Form1
         End If
         Catch e1 As Exception
          End Try
-        Me.home = "file:///" + System.IO.Path.Combine(Application.StartupPath, "Assets/index.html")
+        Me.home = New Uri(System.IO.Path.Combine(Application.StartupPath, "Assets/index.html")).AbsoluteUri
         Me.home = Me.home.Replace("\", "/")
         Me.browser.Source = New Uri(Me.home)
         Me.Label1.Text = DateTime.Now.ToString("H:mm")
