@@ -11,6 +11,7 @@ Public Class Form1
 
     Dim home As String
     Dim theme As String
+    Dim jbtext As String
     Public x As Integer
     Public y As Integer
     Public h As Integer
@@ -61,7 +62,7 @@ Public Class Form1
 
 
         If My.Application.CommandLineArgs.Count > 0 Then
-            Dim jbtext As String = My.Computer.FileSystem.ReadAllText(My.Application.CommandLineArgs(0))
+            jbtext = My.Computer.FileSystem.ReadAllText(My.Application.CommandLineArgs(0))
 
         Else
             My.Computer.Registry.ClassesRoot.CreateSubKey(".braleria").SetValue("", "JbReader", Microsoft.Win32.RegistryValueKind.String)
@@ -140,6 +141,8 @@ Public Class Form1
 
     Private Sub browser_DocumentReady(sender As System.Object, e As Awesomium.Core.UrlEventArgs) Handles browser.DocumentReady
         Console.WriteLine(e.Url.ToString)
+        ' A script named on the command line goes to the page's show function once the home page is ready.
+        If jbtext IsNot Nothing AndAlso e.Url.AbsoluteUri.StartsWith(Me.home) Then browser.ExecuteJavascript("showScript(" & System.Web.HttpUtility.JavaScriptStringEncode(jbtext, True) & ")")
 
     End Sub
 

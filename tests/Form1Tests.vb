@@ -44,6 +44,7 @@ Public Class Form1Tests
         Dim home = New Uri(Path.Combine(Application.StartupPath, "Assets", "index.html"))
         Assert.Equal(home, browser.Source)
         Assert.StartsWith("file:///", browser.Source.AbsoluteUri)
+        Assert.Contains("function showScript(text)", File.ReadAllText(home.LocalPath))
     End Sub
 
     <Fact>
@@ -59,14 +60,39 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub StartWithoutAFileRegistersTheType()
+    Public Sub StartWithoutAFileRegistersTheTypeAndHandsThePageNothing()
         Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree(".braleria", False)
         Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("JbReader", False)
+        Dim written As New StringWriter()
+        Dim out = Console.Out
+        Console.SetOut(written)
         Using started As New Form1()
             started.Show()
         End Using
+        Console.SetOut(out)
+        Assert.EndsWith("Assets/index.html", written.ToString().Trim())
+        Assert.DoesNotContain("showScript(", written.ToString())
         Assert.Equal("JbReader", Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(".braleria").GetValue(""))
         Assert.Equal(Application.ExecutablePath & " ""%l"" ", Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("JbReader\shell\open\command").GetValue(""))
+    End Sub
+
+    <Fact>
+    Public Sub StartWithAFileHandsItsTextToThePageOnceItIsReady()
+        Dim script = Path.GetTempFileName() & ".braleria"
+        File.WriteAllText(script, "第一幕 ""开场""" & vbLf & "甲：你好")
+        Dim start As New ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, "BraleriaJbReader.exe") & """ """ & script & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8}
+        start.EnvironmentVariables("LANG") = "C.UTF-8"
+        Dim lines As New Concurrent.ConcurrentQueue(Of String)
+        Using reader = Process.Start(start)
+            AddHandler reader.OutputDataReceived, Sub(sender, e) lines.Enqueue(e.Data)
+            reader.BeginOutputReadLine()
+            PumpUntil(Function() lines.Any(Function(line) line IsNot Nothing AndAlso line.StartsWith("showScript(")), 20)
+            reader.Kill()
+        End Using
+        Dim shown = lines.ToList().FindIndex(Function(line) line IsNot Nothing AndAlso line.StartsWith("showScript("))
+        Assert.Equal("showScript(""第一幕 \""开场\""\n甲：你好"")", lines(shown))
+        Assert.EndsWith("Assets/index.html", lines(shown - 1))
     End Sub
 
     <Fact>

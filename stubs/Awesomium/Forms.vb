@@ -40,6 +40,11 @@ Namespace Awesomium.Windows.Forms
             RaiseEvent DocumentReady(Me, New UrlEventArgs(_source))
         End Sub
 
+        ''' <summary>Runs no script: writes the script that it was given to the console.</summary>
+        Public Sub ExecuteJavascript(ByVal script As String)
+            Console.WriteLine(script)
+        End Sub
+
         Public Function CreateGlobalJavascriptObject(ByVal name As String) As JSObject
             If Not globals.ContainsKey(name) Then globals(name) = New JSObject()
             Return globals(name)
