@@ -84,7 +84,9 @@ Public Class Form1
     End Sub
 
     Private Sub lblTitle_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles lblTitle.MouseDown
-
+        ' The window has no border: a press on the title drags it, as a press on a caption would (WM_NCLBUTTONDOWN, HTCAPTION).
+        ReleaseCapture()
+        SendMessage(Me.Handle, &HA1, 2, 0)
     End Sub
 
     Function OpenFile()

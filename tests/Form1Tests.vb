@@ -180,6 +180,12 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub PressOnTheTitleDragsThroughUser32()
+        Raise(form.lblTitle, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Contains("libuser32.dll.so", File.ReadAllText("/proc/self/maps"))
+    End Sub
+
+    <Fact>
     Public Sub CordovaAddressGoesToTheHomePageWithItsFragment()
         Dim home = browser.Source.AbsoluteUri
         browser.Source = New Uri("http://app.example/bdsocial/cordova.html#/read/7")
