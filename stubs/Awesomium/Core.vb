@@ -29,7 +29,7 @@ Namespace Awesomium.Core
     End Class
 
     Public Class WebPreferences
-        Public Sub New(ByVal smart As Boolean)
+        Public Sub New(ByVal defaults As Boolean)
         End Sub
 
         Public Property FileAccessFromFileURL As Boolean
