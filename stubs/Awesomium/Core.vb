@@ -110,10 +110,6 @@ Namespace Awesomium.Core
     Public Class ConsoleMessageEventArgs
         Inherits EventArgs
 
-        Public Sub New(ByVal message As String)
-            Me.Message = message
-        End Sub
-
         Public ReadOnly Property Message As String
     End Class
 
