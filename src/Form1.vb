@@ -75,7 +75,7 @@ Public Class Form1
         Me.home = New Uri(System.IO.Path.Combine(Application.StartupPath, "Assets/index.html")).AbsoluteUri
         Me.home = Me.home.Replace("\", "/")
         Me.browser.Source = New Uri(Me.home)
-        Me.Label1.Text = DateTime.Now.ToString("H:mm")
+        Me.Label1.Text = DateTime.Now.ToString("HH:mm")
         Me.Timer1.Start()
         Me.Timer2.Start()
 
@@ -199,9 +199,8 @@ Public Class Form1
         Console.WriteLine(e.Url)
 
         If e.Url.AbsoluteUri.IndexOf("http://app.example/bdsocial/cordova.html") >= 0 Then
-            ' Sends that address back to the local home page and keeps the text after the first
-            ' '#' as its fragment.
-            browser.Source = New Uri(Me.home & "#" & e.Url.AbsoluteUri.Split("#")(1))
+            ' Sends that address back to the local home page and keeps its fragment, if it has one.
+            browser.Source = New Uri(Me.home & e.Url.Fragment)
         End If
 
     End Sub

@@ -189,7 +189,9 @@ Public Class Form1Tests
     Public Sub CordovaAddressGoesToTheHomePageWithItsFragment()
         Dim home = browser.Source.AbsoluteUri
         browser.Source = New Uri("http://app.example/bdsocial/cordova.html#/read/7")
-        Assert.Equal(New Uri(home & "#/read/7"), browser.Source)
+        Assert.Equal(home & "#/read/7", browser.Source.AbsoluteUri)
+        browser.Source = New Uri("http://app.example/bdsocial/cordova.html")
+        Assert.Equal(home, browser.Source.AbsoluteUri)
     End Sub
 
     <Fact>
