@@ -40,7 +40,7 @@ Public Class Form1Tests
     Public Sub StartShowsTitleClockAndHomePage()
         Assert.Equal("壹剧本", GetType(Form1).Assembly.GetCustomAttribute(Of AssemblyProductAttribute)().Product)
         Assert.Equal(Application.ProductName & "  " & Application.ProductVersion.Substring(0, 5), form.lblTitle.Text)
-        Assert.Matches("^\d{1,2}:\d\d$", form.Label1.Text)
+        Assert.Matches("^\d\d:\d\d$", form.Label1.Text)
         Dim home = New Uri(Path.Combine(Application.StartupPath, "Assets", "index.html"))
         Assert.Equal(home, browser.Source)
         Assert.StartsWith("file:///", browser.Source.AbsoluteUri)
