@@ -108,7 +108,7 @@ Public Class Form1
     ''' This handler is bound synchronously, so its string goes back to the page. It is the file
     ''' text, or "" when the dialog is cancelled or the read fails.
     ''' </summary>
-    Private Function JSHandler(args As JSValue()) As String
+    Private Function OpenFileHandler(args As JSValue()) As String
         Try
             Dim text1 = OpenFile()
             Return text1.ToString()
@@ -119,7 +119,7 @@ Public Class Form1
 
 
     End Function
-    Private Sub JSHandler2(sender As Object, args As JavascriptMethodEventArgs)
+    Private Sub ReloadHandler(sender As Object, args As JavascriptMethodEventArgs)
         Try
             Me.browser.Reload(True)
         Catch ex As Exception
@@ -128,7 +128,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub JSHandler3(sender As Object, args As JavascriptMethodEventArgs)
+    Private Sub NavigateHandler(sender As Object, args As JavascriptMethodEventArgs)
         Try
             Dim target As Uri = Nothing
             ' Only absolute http, https and mailto addresses are handed to Process.Start. Anything
@@ -148,7 +148,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub JSHandler4(sender As Object, args As JavascriptMethodEventArgs)
+    Private Sub ThemeHandler(sender As Object, args As JavascriptMethodEventArgs)
         Try
             If args.Arguments(0).ToString = "cool" Then
                 theme = args.Arguments(0).ToString()
@@ -173,17 +173,17 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Awesomium_Windows_Forms_WebControl_ShowContextMenu(sender As Object, e As Awesomium.Core.ContextMenuEventArgs) Handles browser.ShowContextMenu
+    Private Sub browser_ShowContextMenu(sender As Object, e As Awesomium.Core.ContextMenuEventArgs) Handles browser.ShowContextMenu
         e.Handled = True
     End Sub
 
-    Private Sub Awesomium_Windows_Forms_WebControl_NativeViewInitialized(sender As Object, e As Awesomium.Core.WebViewEventArgs) Handles browser.NativeViewInitialized
+    Private Sub browser_NativeViewInitialized(sender As Object, e As Awesomium.Core.WebViewEventArgs) Handles browser.NativeViewInitialized
         Try
-            Using ControlAapi As JSObject = browser.CreateGlobalJavascriptObject("winObj")
-                ControlAapi.Bind("callOpenFile", AddressOf JSHandler)
-                ControlAapi.BindAsync("callReload", AddressOf JSHandler2)
-                ControlAapi.BindAsync("callNavigate", AddressOf JSHandler3)
-                ControlAapi.BindAsync("callTheme", AddressOf JSHandler4)
+            Using winObj As JSObject = browser.CreateGlobalJavascriptObject("winObj")
+                winObj.Bind("callOpenFile", AddressOf OpenFileHandler)
+                winObj.BindAsync("callReload", AddressOf ReloadHandler)
+                winObj.BindAsync("callNavigate", AddressOf NavigateHandler)
+                winObj.BindAsync("callTheme", AddressOf ThemeHandler)
             End Using
 
 
@@ -194,7 +194,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Awesomium_Windows_Forms_WebControl_AddressChanged(sender As Object, e As Awesomium.Core.UrlEventArgs) Handles browser.AddressChanged
+    Private Sub browser_AddressChanged(sender As Object, e As Awesomium.Core.UrlEventArgs) Handles browser.AddressChanged
 
         Console.WriteLine(e.Url)
 
@@ -205,7 +205,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Awesomium_Windows_Forms_WebControl_ConsoleMessage(sender As Object, e As Awesomium.Core.ConsoleMessageEventArgs) Handles browser.ConsoleMessage
+    Private Sub browser_ConsoleMessage(sender As Object, e As Awesomium.Core.ConsoleMessageEventArgs) Handles browser.ConsoleMessage
         Console.WriteLine(e.Message)
     End Sub
 
