@@ -93,8 +93,7 @@ Public Class Form1
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
                 Using sr As StreamReader = New StreamReader(OpenFileDialog1.FileName)
-                    Dim Line As String = sr.ReadToEnd
-                    Return Line
+                    Return sr.ReadToEnd
                 End Using
             Catch e As Exception
                 Console.WriteLine("The file could not be read:")
@@ -110,8 +109,7 @@ Public Class Form1
     ''' </summary>
     Private Function OpenFileHandler(args As JSValue()) As String
         Try
-            Dim text1 = OpenFile()
-            Return text1.ToString()
+            Return OpenFile().ToString()
         Catch ex As Exception
             MessageBox.Show("打开文件出现错误！" & ex.Message())
             Return 1
