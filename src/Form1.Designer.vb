@@ -36,7 +36,7 @@ Partial Class Form1
         Me.titlePanel = New System.Windows.Forms.TableLayoutPanel()
         Me.lblTitle = New System.Windows.Forms.Label()
         Me.appIcon = New System.Windows.Forms.PictureBox()
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.btnHome = New System.Windows.Forms.PictureBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.WebSessionProvider1 = New Awesomium.Windows.Forms.WebSessionProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
@@ -49,7 +49,7 @@ Partial Class Form1
         Me.topPanel.SuspendLayout()
         Me.titlePanel.SuspendLayout()
         CType(Me.appIcon, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.btnHome, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'mainLayout
@@ -133,7 +133,7 @@ Partial Class Form1
         Me.topPanel.Controls.Add(Me.btnMin, 6, 0)
         Me.topPanel.Controls.Add(Me.titlePanel, 2, 0)
         Me.topPanel.Controls.Add(Me.appIcon, 1, 1)
-        Me.topPanel.Controls.Add(Me.PictureBox1, 5, 0)
+        Me.topPanel.Controls.Add(Me.btnHome, 5, 0)
         Me.topPanel.Controls.Add(Me.Label1, 3, 1)
         Me.topPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.topPanel.Font = New System.Drawing.Font("Marlett", 8.0!)
@@ -221,18 +221,18 @@ Partial Class Form1
         Me.appIcon.TabIndex = 5
         Me.appIcon.TabStop = False
         '
-        'PictureBox1
+        'btnHome
         '
-        Me.PictureBox1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PictureBox1.Image = Global.Braleria.JbReader.My.Resources.Resources.refresh
-        Me.PictureBox1.Location = New System.Drawing.Point(676, 6)
-        Me.PictureBox1.Margin = New System.Windows.Forms.Padding(4, 6, 2, 4)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.topPanel.SetRowSpan(Me.PictureBox1, 2)
-        Me.PictureBox1.Size = New System.Drawing.Size(24, 13)
-        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
-        Me.PictureBox1.TabIndex = 11
-        Me.PictureBox1.TabStop = False
+        Me.btnHome.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.btnHome.Image = Global.Braleria.JbReader.My.Resources.Resources.refresh
+        Me.btnHome.Location = New System.Drawing.Point(676, 6)
+        Me.btnHome.Margin = New System.Windows.Forms.Padding(4, 6, 2, 4)
+        Me.btnHome.Name = "btnHome"
+        Me.topPanel.SetRowSpan(Me.btnHome, 2)
+        Me.btnHome.Size = New System.Drawing.Size(24, 13)
+        Me.btnHome.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.btnHome.TabIndex = 11
+        Me.btnHome.TabStop = False
         '
         'Label1
         '
@@ -291,7 +291,7 @@ Partial Class Form1
         Me.titlePanel.ResumeLayout(False)
         Me.titlePanel.PerformLayout()
         CType(Me.appIcon, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.btnHome, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub
@@ -306,7 +306,7 @@ Partial Class Form1
     Friend WithEvents titlePanel As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lblTitle As System.Windows.Forms.Label
     Friend WithEvents appIcon As System.Windows.Forms.PictureBox
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents btnHome As System.Windows.Forms.PictureBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Timer2 As System.Windows.Forms.Timer

@@ -46,7 +46,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub btnHome_Click(sender As System.Object, e As System.EventArgs) Handles PictureBox1.Click
+    Private Sub btnHome_Click(sender As System.Object, e As System.EventArgs) Handles btnHome.Click
 
 
         Me.browser.Source = New Uri(Me.home)

@@ -166,7 +166,7 @@ Public Class Form1Tests
     Public Sub RefreshIconGoesHome()
         Dim home = browser.Source
         browser.Source = New Uri("about:blank")
-        Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+        Raise(form.btnHome, "OnClick", EventArgs.Empty)
         Assert.Equal(home, browser.Source)
     End Sub
 
